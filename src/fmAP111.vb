@@ -262,8 +262,9 @@ Err_Renamed:
                                 & lsPrice2 & vbTab & lsPrice3 & vbTab & lsItemCode
                         .AddRow(lsMsg)
                         .IsSubtotal(.LastRow) = False
-                        ' InitUsage and cmdQryItem use this index to find the header row.
-                        .RowData(.LastRow) = liParentRow
+                        ' InitUsage and cmdQryItem use this index to find the header row. It is
+                        ' kept as text, since RowData is compared with "T".
+                        .RowData(.LastRow) = CStr(liParentRow)
                         rsItem.MoveNext()
                     Loop
                 End If
