@@ -112,6 +112,9 @@ Public Class FitsGrid
             Return mGrid.ColHidden(ColIndex(name))
         End Get
         Set(ByVal value As Boolean)
+            ' An option box restored in initForm hides a column before the keys are set; initForm
+            ' hides it itself once they are.
+            If ColIndex(name) < 0 Then Exit Property
             mGrid.ColHidden(ColIndex(name)) = value
         End Set
     End Property
