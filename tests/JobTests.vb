@@ -270,6 +270,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Executable_OpensItsWindowAndExitButtonEndsIt()
+        ' 結束 sits where it does on this test's own form, which has the same layout; that form is
+        ' hidden so that the click reaches the program's window.
+        Dim pt As Point = f.PointToClient(f.cmdExit.PointToScreen(New Point(10, 10)))
+        f.Hide()
+        Application.DoEvents()
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AP111.exe")) With {.UseShellExecute = False})
+        Try
+            Dim wid As String = Xdotool("search --sync --onlyvisible --name ""^AP111 """)
+            Xdotool("mousemove --window " & wid & " " & pt.X & " " & pt.Y & " click 1")
+            Assert.True(p.WaitForExit(20000))
+            Assert.Equal(0, p.ExitCode)
+        Finally
+            If Not p.HasExited Then p.Kill()
+        End Try
+    End Sub
+
+    Private Shared Function Xdotool(args As String) As String
+        Dim x As Process = Process.Start(New ProcessStartInfo("timeout", "30 xdotool " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lsOut As String = x.StandardOutput.ReadLine()
+        x.WaitForExit()
+        Return lsOut
+    End Function
+
+    <Fact>
     Public Sub PickHelper_OpensBottomRightAndEscapeHides()
         Using pick As New frmPickF1
             pick.Show()
