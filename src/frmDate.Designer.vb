@@ -19,19 +19,22 @@ Partial Class frmDate
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.calDate = New System.Windows.Forms.MonthCalendar()
+        Me.dtpDate = New System.Windows.Forms.DateTimePicker()
         Me.pnlBottom = New System.Windows.Forms.Panel()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.pnlBottom.SuspendLayout()
         Me.SuspendLayout()
         '
-        'calDate
+        'dtpDate
         '
-        Me.calDate.Location = New System.Drawing.Point(9, 9)
-        Me.calDate.MaxSelectionCount = 1
-        Me.calDate.Name = "calDate"
-        Me.calDate.TabIndex = 0
+        Me.dtpDate.CustomFormat = "yyyy/MM/dd"
+        Me.dtpDate.Font = New System.Drawing.Font("新細明體", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
+        Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpDate.Location = New System.Drawing.Point(35, 20)
+        Me.dtpDate.Name = "dtpDate"
+        Me.dtpDate.Size = New System.Drawing.Size(180, 30)
+        Me.dtpDate.TabIndex = 0
         '
         'pnlBottom
         '
@@ -70,8 +73,8 @@ Partial Class frmDate
         Me.CancelButton = Me.cmdCancel
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(250, 230)
-        Me.Controls.Add(Me.calDate)
+        Me.ClientSize = New System.Drawing.Size(250, 120)
+        Me.Controls.Add(Me.dtpDate)
         Me.Controls.Add(Me.pnlBottom)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -84,7 +87,7 @@ Partial Class frmDate
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents calDate As System.Windows.Forms.MonthCalendar
+    Friend WithEvents dtpDate As System.Windows.Forms.DateTimePicker
     Friend WithEvents pnlBottom As System.Windows.Forms.Panel
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button

@@ -10,7 +10,7 @@ Public Class frmDate
     Public Function PickDate(ByVal s1 As String, ByVal s2 As String) As Boolean
         If Me.ShowDialog() <> DialogResult.OK Then Return False
         ' The invariant culture keeps the "/" of gCalendar whatever the system's date separator is.
-        DatePicked = calDate.SelectionStart.ToString(gCalendar, Globalization.CultureInfo.InvariantCulture)
+        DatePicked = dtpDate.Value.ToString(gCalendar, Globalization.CultureInfo.InvariantCulture)
         Return True
     End Function
 End Class

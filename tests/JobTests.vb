@@ -198,7 +198,7 @@ Public Class JobTests
         f.imgNextB.PerformClick()
         Assert.Equal({"2016/09/01", "2016/09/30"}, {f.txtDateB.Text, f.txtDateE.Text})
         Answer(Of frmDate)(Sub(d)
-                               d.calDate.SetDate(New Date(2016, 8, 5))
+                               d.dtpDate.Value = New Date(2016, 8, 5)
                                d.cmdOK.PerformClick()
                            End Sub)
         Raise(f.txtDateE, "OnDoubleClick", EventArgs.Empty)
