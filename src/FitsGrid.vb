@@ -89,19 +89,13 @@ Public Class FitsGrid
         End Set
     End Property
 
-    Public Property FixedColAlign(ByVal col As Integer) As Integer
-        Get
-            Return mGrid.FixedAlignment(col)
-        End Get
+    Public WriteOnly Property FixedColAlign(ByVal col As Integer) As Integer
         Set(ByVal value As Integer)
             mGrid.FixedAlignment(col) = value
         End Set
     End Property
 
-    Public Property ColAlign(ByVal name As String) As Integer
-        Get
-            Return mGrid.ColAlignment(ColIndex(name))
-        End Get
+    Public WriteOnly Property ColAlign(ByVal name As String) As Integer
         Set(ByVal value As Integer)
             mGrid.ColAlignment(ColIndex(name)) = value
         End Set

@@ -347,19 +347,13 @@ Namespace C1.Win.C1FlexGrid.Classic
         ''' Alignment codes: 3 * horizontal (left, center, right) + vertical (top, center, bottom),
         ''' so 4 is center-center and 7 is right-center.
         ''' </summary>
-        Public Property ColAlignment(col As Integer) As Integer
-            Get
-                Return AlignCode(dgv.Columns(col).DefaultCellStyle.Alignment)
-            End Get
+        Public WriteOnly Property ColAlignment(col As Integer) As Integer
             Set(value As Integer)
                 dgv.Columns(col).DefaultCellStyle.Alignment = ContentAlign(value)
             End Set
         End Property
 
-        Public Property FixedAlignment(col As Integer) As Integer
-            Get
-                Return AlignCode(dgv.Columns(col).HeaderCell.Style.Alignment)
-            End Get
+        Public WriteOnly Property FixedAlignment(col As Integer) As Integer
             Set(value As Integer)
                 dgv.Columns(col).HeaderCell.Style.Alignment = ContentAlign(value)
             End Set
@@ -481,48 +475,25 @@ Namespace C1.Win.C1FlexGrid.Classic
         ''' header row and the widest line sets the column count.
         ''' </summary>
         Public Sub LoadGrid(fileName As String, format As FileFormatEnum)
-            Dim lines As New List(Of List(Of String))
-            Dim text As String = System.IO.File.ReadAllText(fileName)
-            Dim field As New System.Text.StringBuilder
-            Dim line As New List(Of String)
-            Dim inQuote As Boolean = False
-            Dim i As Integer = 0
-            Do While i < text.Length
-                Dim ch As Char = text(i)
-                If inQuote Then
-                    If ch = """"c AndAlso i + 1 < text.Length AndAlso text(i + 1) = """"c Then
-                        field.Append(ch) : i += 1
-                    ElseIf ch = """"c Then
-                        inQuote = False
-                    Else
-                        field.Append(ch)
-                    End If
-                ElseIf ch = """"c Then
-                    inQuote = True
-                ElseIf ch = ","c Then
-                    line.Add(field.ToString()) : field.Clear()
-                ElseIf ch = ControlChars.Lf OrElse ch = ControlChars.Cr Then
-                    If ch = ControlChars.Cr AndAlso i + 1 < text.Length AndAlso text(i + 1) = ControlChars.Lf Then i += 1
-                    line.Add(field.ToString()) : field.Clear()
-                    lines.Add(line) : line = New List(Of String)
-                Else
-                    field.Append(ch)
-                End If
-                i += 1
-            Loop
-            If field.Length > 0 OrElse line.Count > 0 Then
-                line.Add(field.ToString()) : lines.Add(line)
-            End If
+            Dim lines As New List(Of String())
+            Using p As New Microsoft.VisualBasic.FileIO.TextFieldParser(fileName, System.Text.Encoding.UTF8)
+                p.SetDelimiters(",")
+                p.HasFieldsEnclosedInQuotes = True
+                p.TrimWhiteSpace = False
+                Do Until p.EndOfData
+                    lines.Add(p.ReadFields())
+                Loop
+            End Using
 
             Dim liCols As Integer = 0
-            For Each l As List(Of String) In lines
-                liCols = Math.Max(liCols, l.Count)
+            For Each l As String() In lines
+                liCols = Math.Max(liCols, l.Length)
             Next
             Rows = 1
             Cols = liCols
             Rows = Math.Max(lines.Count, 1)
             For r As Integer = 0 To lines.Count - 1
-                For c As Integer = 0 To lines(r).Count - 1
+                For c As Integer = 0 To lines(r).Length - 1
                     Item(r, c) = lines(r)(c)
                 Next
             Next
@@ -539,13 +510,6 @@ Namespace C1.Win.C1FlexGrid.Classic
             If code < 0 OrElse code > 8 Then code = 1
             ' TopLeft is 1; each step right doubles it and each step down multiplies it by 16.
             Return CType(1 << ((code \ 3) + 4 * (code Mod 3)), DataGridViewContentAlignment)
-        End Function
-
-        Private Shared Function AlignCode(a As DataGridViewContentAlignment) As Integer
-            For code As Integer = 0 To 8
-                If ContentAlign(code) = a Then Return code
-            Next
-            Return 1
         End Function
 
         ' Applies FixedCols (frozen) and ExtendLastCol (last column fills) to the columns.
