@@ -108,8 +108,8 @@ Public Class FitsGrid
         Set(ByVal value As Boolean)
             ' An option box restored in initForm hides a column before the keys are set; initForm
             ' hides it itself once they are.
-            If ColIndex(name) < 0 Then Exit Property
-            mGrid.ColHidden(ColIndex(name)) = value
+            Dim liCol As Integer = ColIndex(name)
+            If liCol >= 0 Then mGrid.ColHidden(liCol) = value
         End Set
     End Property
 
