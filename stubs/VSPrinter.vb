@@ -48,12 +48,6 @@ Namespace C1.Win.VSPrinter
             End Set
         End Property
 
-        Public ReadOnly Property PageCount As Integer
-            Get
-                Return mPages
-            End Get
-        End Property
-
         Private ReadOnly Property LineH As Integer
             Get
                 Return CInt(FontSize * 20 * 1.5)
