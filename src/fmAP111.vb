@@ -9,6 +9,7 @@ Public Class fmAP111
     Private mUsageGrid As FitsGrid
     Private mfgListGrid As FitsGrid
     Private mfgMat As FitsGrid
+    Private moToolTip As ToolTip
 
     ''' <summary>
     ''' Lowest TypeNo searched by DispS2Item.
@@ -26,8 +27,8 @@ Public Class fmAP111
         mUsageGrid = New FitsGrid(Me.fgMatUsage)
         mfgMat = New FitsGrid(Me.fgMat)
 
-        Dim oToolTip As New ToolTip()
-        oToolTip.SetToolTip(Me.lblProgID, App.UpdateDate)
+        moToolTip = New ToolTip(Me.components)
+        moToolTip.SetToolTip(Me.lblProgID, App.UpdateDate)
 
         Me.Text = ""
         initCaption(Me, False)
@@ -152,11 +153,10 @@ Public Class fmAP111
         Call InitMat()
         Call initRegistryPanel(Me.pnl03, "")
 
-        Me.Cursor = Cursors.Default : DoEvents()
-        Me.C1SizerLight1.Enabled = True
-
 Err_Exit:
         On Error Resume Next
+        Me.Cursor = Cursors.Default : DoEvents()
+        Me.C1SizerLight1.Enabled = True
         Exit Sub
 Err_Renamed:
         ErrorProc("initForm") : Resume Err_Exit
@@ -496,8 +496,7 @@ Err_Renamed:
         Dim lsDate As Object
         lsDate = aDate.CreationTime
 
-        Dim oToolTip As New ToolTip()
-        oToolTip.SetToolTip(Me.lblProgID, lsDate)
+        moToolTip.SetToolTip(Me.lblProgID, lsDate)
 
 Err_Exit:
         On Error Resume Next
@@ -892,7 +891,8 @@ Err_Renamed:
         '再一一新增新資料
         Dim i As Integer
         Dim mu As MATUSAGE
-        For i = 1 To Me.mUsageGrid.LastRow
+        i = 1
+        Do While i <= Me.mUsageGrid.LastRow
             mu = New MATUSAGE
             mu.ItemName = Me.txtItemName.Text
             mu.MatName = Me.mUsageGrid.Item(i, "MatName")
@@ -904,13 +904,14 @@ Err_Renamed:
             If mu.AddNew(goFC) = False Then
                 lsMsg = _T("新增用料檔錯誤", "") & ":" & mu.ItemName & "/" & mu.MatName
                 frmMsg.ShowMsg(lsMsg, App.Title, False)
-                Me.mUsageGrid.RemoveRow(Me.mUsageGrid.LastRow)
+                Me.mUsageGrid.RemoveRow(i)
             Else
                 ' Loaded rows carry no RowData. Storing the saved record lets later edits and
                 ' deletes reach it by RNo.
                 Me.mUsageGrid.RowData(i) = mu
+                i = i + 1
             End If
-        Next
+        Loop
 
 Err_Exit:
         On Error Resume Next
@@ -1260,6 +1261,7 @@ NextMat:
         End With
 
         frm.ShowDialog()
+        frm.Dispose()
 
 
 Err_Exit:
@@ -1441,15 +1443,22 @@ Err_Renamed:
             lsMsg = ""
             lsMsg = lsMsg & rs("TypeNo") & vbTab ' 項目類別代碼
             lsMsg = lsMsg & rs("ItemName") & vbTab ' 項目名稱
-            lsMsg = lsMsg & rs("KPType") & vbTab
-            lsMsg = lsMsg & rs("Remark") & vbTab
+            lsMsg = lsMsg & rs("Price1") & vbTab
+            lsMsg = lsMsg & rs("Price2") & vbTab
+            lsMsg = lsMsg & rs("Price3") & vbTab
             lsMsg = lsMsg & rs("ItemCode") & vbTab ' 項目編碼
-            lsMsg = lsMsg & rs("ImgFile") & vbTab
             lsMsg = lsMsg & rs("RNo") & vbTab ' 資料庫記錄編號（RecordNo）
             liFoundRow = liFoundRow + 1
             Me.fgMenuItem.AddItem(lsMsg, liFoundRow)
             rs.MoveNext()
         Loop
+        ' Rows below moved down, so their stored header row indexes past pvRow move with them.
+        Dim j As Integer
+        For j = liFoundRow + 1 To Me.fgMenuItem.Rows - 1
+            If ValFS(Me.fgMenuItem.RowData(j)) > pvRow Then
+                Me.fgMenuItem.RowData(j) = CStr(ValFS(Me.fgMenuItem.RowData(j)) + liFoundRow - pvRow)
+            End If
+        Next
 
 Err_Exit:
         On Error Resume Next

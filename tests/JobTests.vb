@@ -142,6 +142,20 @@ Public Class JobTests
         Assert.True(EditCell(f.fgMatUsage, 1, 1, "2"))
         Assert.Equal("Beef:2/0.8/0", Usage("雞腿飯"))
         Assert.Equal("Beef:1/0.8/0", Usage("排骨飯"))
+        ' A row that fails to save is dropped from the grid; the rows after it are still saved.
+        f.fgMatList.Row = 3
+        f.cmdAddMatUsage.PerformClick()
+        f.cmdCopy.PerformClick()
+        Exec("alter table matusage add constraint paste_fails check (itemname <> '排骨飯' or matname <> 'Beef') not valid")
+        Try
+            f.fgMenuItem.Row = 3
+            f.cmdPaste.PerformClick()
+        Finally
+            Exec("alter table matusage drop constraint paste_fails")
+        End Try
+        Assert.Equal("Chicken:0/0/0", Usage("排骨飯"))
+        Assert.Equal({2, "Chicken"}, {f.fgMatUsage.Rows, f.fgMatUsage(1, 0)})
+        Assert.Equal({"新增用料檔錯誤:排骨飯/Beef"}, Messages)
     End Sub
 
     <Fact>
@@ -152,8 +166,11 @@ Public Class JobTests
         f.fgMenuItem.Row = 2
         f.cmdShowS2.PerformClick()
         Assert.Equal(9, f.fgMenuItem.Rows)
-        Assert.Equal("紅茶", f.fgMenuItem(3, 1))
+        Assert.Equal({"紅茶", "C01"}, {f.fgMenuItem(3, 1), f.fgMenuItem(3, 5)})
         Assert.Equal("排骨飯", f.fgMenuItem(4, 1))
+        ' Items below still take their headings from their own type row, now one row lower.
+        f.fgMenuItem.Row = 6
+        Assert.Equal({"牛肉麵", "單點"}, {f.txtItemName.Text, f.fgMatUsage(0, 1)})
     End Sub
 
     <Fact>
