@@ -808,8 +808,7 @@ Err_Renamed:
         Dim lsItem As String
         Dim lsValue As String
         lsItem = "" : lsValue = ""
-        ' 13 is the Enter key.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             If Trim(Me.txtQryText.Text) <> "" Then
                 Me.cmdQryItem.PerformClick()
             End If
