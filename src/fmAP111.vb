@@ -1433,7 +1433,7 @@ Err_Renamed:
         liFoundRow = pvRow
         vSQL = "SELECT * "
         vSQL = vSQL & "  From MENUITEM"
-        vSQL = vSQL & "  Where TypeNo >= " & Val(mcAUTOSET_TYPE)
+        vSQL = vSQL & "  Where TypeNo >= " & mcAUTOSET_TYPE
         vSQL = vSQL & "   and Remark = " & QuotStr(pvItemName, False)
         vSQL = vSQL & " order by TypeNo, CtrlFlag, itemno"
         Console.WriteLine(vSQL)
