@@ -1012,7 +1012,7 @@ Err_Renamed:
         Dim liCount As Object
         Dim lsMsg As String, lsWork As Object
         Dim lsHead1 As String, lsHead2 As Object
-        Dim lsTitle1 As String, lsTitle2 As String
+        Dim lsTitle1 As String
         Dim lsMatType As Object, lsItemName As Object, lsPriceType As Object
         Dim lsLastItem As Object, lsItemPrice As Object, lsLastMatQty As Object
         Dim ldPriceType1 As Object, ldPriceType2 As Object, ldPriceType3 As Object, ldAllType As Object
@@ -1239,8 +1239,7 @@ NextMat:
             lsHead1 = "<1800#<3700#>1200#>1100#>1100#>1100;"
             lsHead2 = "<5500#>4500;"
             lsTitle1 = _T("   主料#  菜  式#銷售/用量#(價別2)#(價別3)#合計  ;", "")
-            lsTitle2 = lsTitle1
-            .AddTable(lsHead1, "", lsTitle2) : frm.AddFGLine(lsTitle2)
+            .AddTable(lsHead1, "", lsTitle1) : frm.AddFGLine(lsTitle1)
             .FontBold = False
 
             For j = 1 To fgList.Rows - 1
