@@ -1,4 +1,4 @@
-' One test a job of fmAP111 (../shared/JOBS.md), each through the form as the program opens it.
+' One test a job of fmAP111, each through the form as the program opens it.
 ' After seed.sql, fgMenuItem holds: 1 飯類, 2 雞腿飯, 3 排骨飯, 4 麵類, 5 牛肉麵, 6 附餐, 7 紅茶; fgMatList
 ' (by name): 1 肉類, 2 Beef, 3 Chicken, 4 Old, 5 蔬菜, 6 Cabbage.
 Public Class JobTests
